@@ -270,7 +270,7 @@ Partial Public Class IEBUrlBuilder
 
     Private Sub tmrUpdate_Tick(sender As Object, e As EventArgs) Handles tmrUpdate.Tick
         Dim blnNeeds As Boolean = False
-        Dim clsVUC = New ralvefen.vuc
+        Dim clsVUC = New Updater.VersionChecker
         Dim strUpgrade As String
         Dim aa As String
         Dim er As Exception
