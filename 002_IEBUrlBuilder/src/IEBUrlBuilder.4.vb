@@ -284,7 +284,7 @@ Partial Public Class IEBUrlBuilder
             'Version (provided by user of class)
             clsVUC.CurrentVersion = My.Application.Info.Version.ToString
             'Url web location of version info
-            clsVUC.VersionWebFile = "https://downloads.example/programs/ieburlbldver.txt"
+            clsVUC.VersionWebFile = My.Settings.VersionWebFile
             'Folder where the application files will go for unzip
             clsVUC.ApplicationFolder = cAPPF.ApplicationFolderPath
 

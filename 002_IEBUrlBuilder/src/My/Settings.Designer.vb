@@ -356,6 +356,18 @@ Namespace My
             End Set
         End Property
         
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://downloads.example/programs/ieburlbldver.txt")>  _
+        Public Property VersionWebFile() As String
+            Get
+                Return CType(Me("VersionWebFile"),String)
+            End Get
+            Set
+                Me("VersionWebFile") = value
+            End Set
+        End Property
+        
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
         Public Sub New()
             MyBase.New
