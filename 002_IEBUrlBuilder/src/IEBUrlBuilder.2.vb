@@ -556,9 +556,9 @@ Partial Public Class IEBUrlBuilder
             ' once per request.
             If My.Settings.RebuildShapes = True AndAlso My.Computer.FileSystem.FileExists(m_strAreaShapeFile) = True Then
                 My.Computer.FileSystem.DeleteFile(m_strAreaShapeFile)
-                My.Settings.RebuildShapes = False
-                My.Settings.Save()
             End If
+            My.Settings.RebuildShapes = False
+            My.Settings.Save()
             RebuildAreaShapes(New T4N)
         End If
         ' Every line not starting with "#", blank lines included, needs at least six
