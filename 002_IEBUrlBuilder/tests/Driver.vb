@@ -60,7 +60,7 @@ Friend Module Driver
         If m_answers.Count = 0 Then m_timer.Stop()
         Dim ctls = All(dlg).ToList()
         Dialogs.Add(dlg.Text)
-        If a.Item2 IsNot Nothing Then ctls.First(Function(c) TypeOf c Is TextBox OrElse TypeOf c Is ComboBox).Text = a.Item2
+        If a.Item2 IsNot Nothing Then ctls.First(Function(c) TypeOf c Is TextBox OrElse (TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown)).Text = a.Item2
         CType(ctls.First(Function(c) TypeOf c Is Button AndAlso c.Text.Replace("&", "") = a.Item1), Button).PerformClick()
     End Sub
 
