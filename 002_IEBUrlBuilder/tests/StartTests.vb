@@ -13,4 +13,25 @@ Public Class StartTests
         Close(f)
     End Sub
 
+    <Theory>
+    <InlineData(True)>
+    <InlineData(False)>
+    Public Sub ClosingSavesSettingsOnlyWhenTickedAndRemembersTheBox(save As Boolean)
+        Clean()
+        Dim f = Start()
+        f.chkSaveSettings.Checked = save
+        f.chkAllMags.Checked = False
+        f.nudMagMin.Value = 5
+        f.cboMapType.SelectedIndex = 2
+        Close(f)
+        Assert.Equal(save.ToString(), File.ReadAllText(Path.Combine(Folder, "settings.txt")).Trim())
+        Settings.Default.Reload()
+        f = Start()
+        Assert.Equal(save, f.chkSaveSettings.Checked)
+        Assert.Equal(Not save, f.chkAllMags.Checked)
+        Assert.Equal(If(save, 5D, 4D), f.nudMagMin.Value)
+        Assert.Equal(If(save, 2, 0), f.cboMapType.SelectedIndex)
+        Close(f)
+    End Sub
+
 End Class
