@@ -13,16 +13,8 @@ Public Class AreaTests
         Return f.cboAreaShapes.Items.Cast(Of Object).Select(Function(i) i.ToString()).ToArray()
     End Function
 
-    Private Function StartOnTab(index As Integer) As Form1
-        Clean()
-        Dim f = Start()
-        f.TabControl1.SelectedIndex = index
-        Return f
-    End Function
-
     Private Function StartWithBox() As Form1
-        Clean()
-        Dim f = Start()
+        Dim f = StartOnTab(0)
         f.txtLatMin.Text = "1.5"
         f.txtLatMax.Text = "2"
         f.txtLonMin.Text = "-3"

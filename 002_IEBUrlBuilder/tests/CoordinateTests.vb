@@ -4,10 +4,8 @@
 ''' </summary>
 Public Class CoordinateTests
 
-    Private Function StartOnTab(index As Integer) As Form1
-        Clean()
-        Dim f = Start()
-        f.TabControl1.SelectedIndex = index
+    Private Function StartSendingFromTab(index As Integer) As Form1
+        Dim f = StartOnTab(index)
         f.optClipboard.Checked = True
         Return f
     End Function
@@ -34,7 +32,7 @@ Public Class CoordinateTests
     <InlineData("45.5S, 20 15 E", "-45.5", "20.2500", "-46.5")>
     <InlineData("-5;170", "-5", "170", "-6")>
     Public Sub TypedLatitudeIsParsedAndGivesTheBounds(typed As String, lat As String, lon As String, latMin As String)
-        Dim f = StartOnTab(1)
+        Dim f = StartSendingFromTab(1)
         Type(f, f.txtLatitude, typed)
         Assert.Equal({lat, lon}, {f.txtLatitude.Text, f.txtLongitude.Text})
         Assert.Equal({latMin, CStr(Val(lat) + 1), "", ""}, Bounds(f))
@@ -43,7 +41,7 @@ Public Class CoordinateTests
 
     <Fact>
     Public Sub SpreadClampsLatitudeWrapsLongitudeAndWarns()
-        Dim f = StartOnTab(1)
+        Dim f = StartSendingFromTab(1)
         f.trbarSpread.Value = 5
         Type(f, f.txtLatitude, "86")
         Type(f, f.txtLongitude, "178 E")
@@ -61,7 +59,7 @@ Public Class CoordinateTests
 
     <Fact>
     Public Sub BoxesClampOnLeavingAndAtSend()
-        Dim f = StartOnTab(0)
+        Dim f = StartSendingFromTab(0)
         Type(f, f.txtLatMin, "-95")
         Type(f, f.txtLonMax, "200")
         Assert.Equal({"-88.92", "", "", "180"}, Bounds(f))
@@ -81,7 +79,7 @@ Public Class CoordinateTests
 
     <Fact>
     Public Sub FiltersEnableTheirControlsAndAddTheirParts()
-        Dim f = StartOnTab(0)
+        Dim f = StartSendingFromTab(0)
         f.chkAllDates.Checked = False
         f.chkAllMags.Checked = False
         f.chkAllDepths.Checked = False

@@ -32,6 +32,14 @@ Friend Module Driver
         Return f
     End Function
 
+    ''' <summary>Starts on an empty program folder with default settings, on the given tab.</summary>
+    Friend Function StartOnTab(index As Integer) As Form1
+        Clean()
+        Dim f = Start()
+        f.TabControl1.SelectedIndex = index
+        Return f
+    End Function
+
     ''' <summary>Closes the form as a user does, so FormClosing saves what it saves.</summary>
     Friend Sub Close(f As Form1)
         f.Close()
