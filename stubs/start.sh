@@ -12,6 +12,12 @@ import os, sys, xml.etree.ElementTree as ET
 path = sys.argv[1]
 os.makedirs(os.path.dirname(path), exist_ok=True)
 root = ET.parse(path).getroot() if os.path.exists(path) else ET.Element("configuration")
+if root.find("configSections") is None:
+    system = ", System, Version=4.0.0.0, Culture=neutral, PublicKeyToken=b77a5c561934e089"
+    declared = ET.SubElement(ET.SubElement(root, "configSections"), "sectionGroup", name="userSettings",
+                             type="System.Configuration.UserSettingsGroup" + system)
+    ET.SubElement(declared, "section", name="IEBUrlBuilder.My.MySettings",
+                  type="System.Configuration.ClientSettingsSection" + system, requirePermission="false")
 group = root.find("userSettings")
 if group is None:
     group = ET.SubElement(root, "userSettings")
