@@ -81,8 +81,9 @@ Public Class SendTests
         Dim f = StartSending("optBrowser")
         f.chkSendAll.Checked = True
         f.cmdSend.PerformClick()
-        Assert.Equal({"index.html", "evtable.phtml", "index.html"}, Browsed().Select(Function(l) l.Split("?"c)(0).Split("/"c).Last()))
-        Assert.Contains("/3dv/", Browsed()(2))
+        ' The browsers run side by side, so the log's order is theirs.
+        Assert.Equal({"http://www.iris.edu/3dv/index.html", "http://www.iris.edu/ieb/evtable.phtml", "http://www.iris.edu/ieb/index.html"},
+                     Browsed().Select(Function(l) l.Split("?"c)(0)).OrderBy(Function(l) l, StringComparer.Ordinal))
         f.chkSendTo3DV.Checked = False
         Assert.Equal({False, False, True, False}, {f.chkSendAll.Checked, f.chkSend2HTML.Checked, f.chkSend2Map.Checked, f.chkSendTo3DV.Checked})
         f.chkSend2Map.Checked = False

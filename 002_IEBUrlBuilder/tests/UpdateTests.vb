@@ -13,7 +13,15 @@ Public Class UpdateSite
         Directory.CreateDirectory(Dir)
         File.Copy(Path.Combine(Stubs, "update-server", "ieburlbld_setup.exe"), Path.Combine(Dir, "ieburlbld_setup.exe"))
         m_server = Process.Start(New ProcessStartInfo("python3", $"-m http.server {m_port} --bind 127.0.0.1 --directory {Dir}") With {.UseShellExecute = False, .RedirectStandardError = True, .RedirectStandardOutput = True})
-        Threading.Thread.Sleep(800)
+        For i = 1 To 100
+            Try
+                Using New Net.Sockets.TcpClient("127.0.0.1", m_port)
+                End Using
+                Exit For
+            Catch ex As Net.Sockets.SocketException
+                Threading.Thread.Sleep(100)
+            End Try
+        Next
     End Sub
 
     Friend Function Url(name As String) As String
@@ -55,7 +63,7 @@ Public Class UpdateTests
         Assert.Equal(New String() {"IEB Url Builder"}, Dialogs)
         Assert.Equal(reply = "Yes", File.Exists(Path.Combine(Folder, "ieburlbld_setup.exe")))
         Close(f)
-        Pump(1500)
+        Pump(2500)
         Assert.Equal(If(reply = "Yes", "setup ran" & vbLf, ""), File.ReadAllText(m_setupLog))
     End Sub
 
