@@ -59,7 +59,7 @@ Public Class AreaTests
         Dim f = StartOnTab(2)
         f.cboAreaShapes.SelectedIndex = f.cboAreaShapes.FindStringExact("FIJI/TONGA REGION(IEB)")
         f.cmdFillBoxes.PerformClick()
-        Assert.Equal({"-32.2", "-12.1", "170.5", "-164.8"}, {f.txtLatMin.Text, f.txtLatMax.Text, f.txtLonMin.Text, f.txtLonMax.Text})
+        Assert.Equal({"-32.2", "-12.1", "170.5", "-164.8"}, Bounds(f))
         Assert.Equal("1000", f.cboNumEvents.Text)
         Assert.Equal(0, f.TabControl1.SelectedIndex)
         Close(f)

@@ -18,10 +18,6 @@ Public Class CoordinateTests
         Pump(50)
     End Sub
 
-    Private Function Bounds(f As Form1) As String()
-        Return {f.txtLatMin.Text, f.txtLatMax.Text, f.txtLonMin.Text, f.txtLonMax.Text}
-    End Function
-
     <Theory>
     <InlineData("45.5", "45.5", "", "44.5")>
     <InlineData("45 S", "-45", "", "-46")>

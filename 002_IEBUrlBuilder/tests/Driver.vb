@@ -39,6 +39,11 @@ Friend Module Driver
         Return f
     End Function
 
+    ''' <summary>The four bound boxes: minimum and maximum latitude, then longitude.</summary>
+    Friend Function Bounds(f As Form1) As String()
+        Return {f.txtLatMin.Text, f.txtLatMax.Text, f.txtLonMin.Text, f.txtLonMax.Text}
+    End Function
+
     ''' <summary>Closes the form as a user does, so FormClosing saves what it saves.</summary>
     Friend Sub Close(f As Form1)
         f.Close()
