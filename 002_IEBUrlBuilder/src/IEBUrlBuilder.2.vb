@@ -227,10 +227,10 @@ Partial Public Class IEBUrlBuilder
             strStartDate = "st"
             strEndDate = "et"
         End If
-        ' With all dates checked, a fixed span is sent and the pickers are ignored.
+        ' With all dates checked, 1970-01-01 to the day after today (UTC) is sent and the pickers are ignored.
         If chkAllDates.Checked = True Then
             If FirstItem = False Then strbld.Append("&")
-            strbld.Append(strStartDate & "=1970-01-01&" & strEndDate & "=2025-01-01")
+            strbld.Append(strStartDate & "=1970-01-01&" & strEndDate & "=" & Date.UtcNow.AddDays(1).ToString("yyyy-MM-dd"))
         Else
             ' The local names run opposite to their use: dtEnd carries the query start and dtStart
             ' the query end. The later of the two picker days gets one day added so that whole day

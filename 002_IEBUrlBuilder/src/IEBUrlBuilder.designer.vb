@@ -355,7 +355,7 @@ Partial Class IEBUrlBuilder
         Me.dtpEnd.Name = "dtpEnd"
         Me.dtpEnd.Size = New System.Drawing.Size(164, 24)
         Me.dtpEnd.TabIndex = 2
-        Me.ToolTip1.SetToolTip(Me.dtpEnd, "End of date range (01/01/2025)")
+        Me.ToolTip1.SetToolTip(Me.dtpEnd, "End of date range")
         '
         'chkAllDates
         '

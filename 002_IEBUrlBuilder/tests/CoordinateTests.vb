@@ -102,7 +102,7 @@ Public Class CoordinateTests
         f.chkAllDepths.Checked = True
         Assert.False(f.dtpStart.Enabled OrElse f.dtpEnd.Enabled OrElse f.nudMagMin.Enabled OrElse f.nudMagMax.Enabled OrElse f.nudMinDepth.Enabled OrElse f.nudMaxDepth.Enabled)
         f.cmdSend.PerformClick()
-        Assert.Contains("?caller=qvs&starttime=1970-01-01&endtime=2025-01-01&orderby=", Clipboard.GetText())
+        Assert.Contains("?caller=qvs&starttime=1970-01-01&endtime=" & Tomorrow() & "&orderby=", Clipboard.GetText())
         Close(f)
     End Sub
 

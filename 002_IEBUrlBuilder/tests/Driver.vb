@@ -39,6 +39,11 @@ Friend Module Driver
         Return f
     End Function
 
+    ''' <summary>The end date that All Available sends: the day after today (UTC).</summary>
+    Friend Function Tomorrow() As String
+        Return Date.UtcNow.AddDays(1).ToString("yyyy-MM-dd")
+    End Function
+
     ''' <summary>The four bound boxes: minimum and maximum latitude, then longitude.</summary>
     Friend Function Bounds(f As Form1) As String()
         Return {f.txtLatMin.Text, f.txtLatMax.Text, f.txtLonMin.Text, f.txtLonMax.Text}

@@ -30,7 +30,7 @@ Public Class SendTests
         f.txtMapCaption.Text = " North: coast, deep "
         f.cboMapType.SelectedIndex = 1
         f.cmdSend.PerformClick()
-        Assert.Equal("http://www.iris.edu/ieb/index.html?caller=qvs&starttime=1970-01-01&endtime=2025-01-01&orderby=time-desc&limit=100" & Box & "&sbl=1&name=North%3A%20coast%2C%20deep&mt=sat", Clipboard.GetText())
+        Assert.Equal("http://www.iris.edu/ieb/index.html?caller=qvs&starttime=1970-01-01&endtime=" & Tomorrow() & "&orderby=time-desc&limit=100" & Box & "&sbl=1&name=North%3A%20coast%2C%20deep&mt=sat", Clipboard.GetText())
         Close(f)
     End Sub
 
@@ -43,7 +43,7 @@ Public Class SendTests
         f.chkPB.Checked = True
         f.cboPriority.SelectedIndex = 1
         f.cmdSend.PerformClick()
-        Assert.Equal("http://www.iris.edu/ieb/evtable.phtml?caller=qvs&st=1970-01-01&et=2025-01-01&ob=mag-desc&li=100" & ShortBox & "&sbl=1&pbl=1&rgn=Rift" &
+        Assert.Equal("http://www.iris.edu/ieb/evtable.phtml?caller=qvs&st=1970-01-01&et=" & Tomorrow() & "&ob=mag-desc&li=100" & ShortBox & "&sbl=1&pbl=1&rgn=Rift" &
                      "&title=IEB%20export%3A%20100%20earthquakes%20as%20an%20HTML%20table." &
                      "&stitle=from%20the%20earliest%20to%20the%20latest%20available%2C%20all%20mags%2C%20all%20depths%2C%20with%20priority%20for%20magnitude%2C%20and%20limited%20to%20100.", Clipboard.GetText())
         f.txtHTMLTitle.Text = "Quakes: big, small"
@@ -59,7 +59,7 @@ Public Class SendTests
         f.chkSendTo3DV.Checked = True
         f.chkSend2Map.Checked = False
         f.cmdSend.PerformClick()
-        Assert.Equal("http://www.iris.edu/3dv/index.html?caller=qvs&st=1970-01-01&et=2025-01-01&ob=time-desc&li=100" & ShortBox & "&sbl=1", Clipboard.GetText())
+        Assert.Equal("http://www.iris.edu/3dv/index.html?caller=qvs&st=1970-01-01&et=" & Tomorrow() & "&ob=time-desc&li=100" & ShortBox & "&sbl=1", Clipboard.GetText())
         Close(f)
     End Sub
 
@@ -70,7 +70,7 @@ Public Class SendTests
     Public Sub OutputOptionsChooseClipboardBrowserOrBoth(output As String, clip As Boolean, browser As Boolean)
         Dim f = StartSending(output)
         f.cmdSend.PerformClick()
-        Dim link = "http://www.iris.edu/ieb/index.html?caller=qvs&starttime=1970-01-01&endtime=2025-01-01&orderby=time-desc&limit=100" & Box & "&sbl=1&mt=hyb"
+        Dim link = "http://www.iris.edu/ieb/index.html?caller=qvs&starttime=1970-01-01&endtime=" & Tomorrow() & "&orderby=time-desc&limit=100" & Box & "&sbl=1&mt=hyb"
         Assert.Equal(If(clip, link, "-"), Clipboard.GetText())
         Assert.Equal(If(browser, {link}, {}), Browsed())
         Close(f)
