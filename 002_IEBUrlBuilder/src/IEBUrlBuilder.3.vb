@@ -6,15 +6,12 @@ Partial Public Class IEBUrlBuilder
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Writes the default shape list to the shape file. Any default line that begins with
-    ''' updateShape's name is replaced by that record; a blank name writes the defaults unchanged.
+    ''' Writes the shape file. With updateShape named, the lines already in the file are written
+    ''' back and any line that begins with its name is replaced by that record; a blank name writes
+    ''' the default shape list.
     ''' </summary>
     Private Sub RebuildAreaShapes(ByVal updateShape As T4N)
         Dim lstShapes As New List(Of String)
-
-        ' Append is False, so the file is truncated. Only the lines in lstShapes are written, so
-        ' lines added to the file earlier are not kept.
-        Dim objWriteFile As New StreamWriter(m_strAreaShapeFile, False)
 
         lstShapes.Add("# This shape file can be edited with any plain text editor")
         lstShapes.Add("# The format is Shape Name,MinLat,MaxLat,MinLon,MaxLon,Number Of Events")
@@ -72,9 +69,13 @@ Partial Public Class IEBUrlBuilder
         lstShapes.Add("VALPARAISO AREA,-32.0000,-32.9000,-73.0000,-71.0000,0")
         lstShapes.Add("WIDER CA AREA,27.0000,40.0000,-123.0000,-114.0000,0")
         lstShapes.Add("YELLOWSTONE PARK,44.1023,45.1085,-111.1074,-109.9800,0")
+        If updateShape.Text.Trim > "" Then lstShapes = New List(Of String)(File.ReadAllLines(m_strAreaShapeFile))
+
+        ' Append is False, so the file is truncated and only the lines in lstShapes are written.
+        Dim objWriteFile As New StreamWriter(m_strAreaShapeFile, False)
 
         For Each strShape As String In lstShapes
-            ' The match is by prefix, so a name that is the start of a longer default name
+            ' The match is by prefix, so a name that is the start of a longer name
             ' replaces that line too. The replacement is written in upper case with ItemData as
             ' the event count.
             If (updateShape.Text.Trim > "") AndAlso (strShape.StartsWith(updateShape.Text)) Then
@@ -123,7 +124,7 @@ Partial Public Class IEBUrlBuilder
 
     ''' <summary>
     ''' Saves the current box as a shape. A new name is appended to the file; an existing name
-    ''' rebuilds the file through RebuildAreaShapes and replaces the list entry.
+    ''' has its line rewritten through RebuildAreaShapes and replaces the list entry.
     ''' </summary>
     Private Sub cmdSaveShape_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdSaveShape.Click
         Dim strShapeName As String = ""
@@ -164,7 +165,7 @@ Partial Public Class IEBUrlBuilder
                 objWriteFile.Close()
                 cboAreaShapes.Items.Add(updateShape)
             Else
-                'rebuild the shapes from scratch with the modified shape
+                'rewrite the shapes file with the modified shape
                 'I'm not madly happy with what I'm trying to do here. Both the object directly above and below contain all the required parameters. In 
                 'RebuildAreaShapes there is no updating of the collection required, as the calling program has already handled this, so I only need the 
                 'T4N object to handle new or overwrites. Nevertheless, for the moment while I consider the best way to do this I shall simply repeat the

@@ -24,7 +24,7 @@ Public Class AreaTests
     End Function
 
     <Fact>
-    Public Sub SaveShapeAppendsANewNameAndRebuildsForAnExistingOne()
+    Public Sub SaveShapeAppendsANewNameAndRewritesTheLineOfAnExistingOne()
         Dim f = StartWithBox()
         Dim count = Shapes().Length
         Answer("OK", "my area")
@@ -32,13 +32,18 @@ Public Class AreaTests
         Assert.Equal("MY AREA,1.5,2,-3,4,20", Shapes().Last())
         Assert.Equal("MY AREA", f.cboAreaShapes.Text)
 
+        f.txtLatMax.Text = "5"
+        Answer("OK", "My Area")
+        f.cmdSaveShape.PerformClick()
         Answer("OK", "Iceland")
         f.cmdSaveShape.PerformClick()
-        Assert.Equal(count, Shapes().Length)
-        Assert.Contains("ICELAND,1.5,2,-3,4,20", Shapes())
-        Assert.Equal(count + 1, f.cboAreaShapes.Items.Count)
-        Assert.Equal(1, Listed(f).Count(Function(n) n = "ICELAND"))
-        Assert.Equal(-3D, CType(f.cboAreaShapes.SelectedItem, IEBUrlBuilder.T4N).Value3)
+        Assert.Equal(count + 1, Shapes().Length)
+        Assert.Equal({"ICELAND,1.5,5,-3,4,20", "MY AREA,1.5,5,-3,4,20"}, Shapes().Where(Function(l) l.StartsWith("ICELAND") OrElse l.StartsWith("MY AREA")))
+        Assert.Equal(Shapes().Select(Function(l) l.Split(","c)(0)).OrderBy(Function(n) n, StringComparer.Ordinal),
+                     Listed(f).OrderBy(Function(n) n, StringComparer.Ordinal))
+        Close(f)
+        f = Start()
+        Assert.Equal(5D, CType(f.cboAreaShapes.Items(f.cboAreaShapes.FindStringExact("MY AREA")), IEBUrlBuilder.T4N).Value2)
         Close(f)
     End Sub
 
