@@ -41,8 +41,7 @@ Public Class AreaTests
         Assert.Equal({"ICELAND,1.5,5,-3,4,20", "MY AREA,1.5,5,-3,4,20"}, Shapes().Where(Function(l) l.StartsWith("ICELAND") OrElse l.StartsWith("MY AREA")))
         Assert.Equal(Shapes().Select(Function(l) l.Split(","c)(0)).OrderBy(Function(n) n, StringComparer.Ordinal),
                      Listed(f).OrderBy(Function(n) n, StringComparer.Ordinal))
-        Close(f)
-        f = Start()
+        f = Restart(f)
         Assert.Equal(5D, CType(f.cboAreaShapes.Items(f.cboAreaShapes.FindStringExact("MY AREA")), IEBUrlBuilder.T4N).Value2)
         Close(f)
     End Sub
