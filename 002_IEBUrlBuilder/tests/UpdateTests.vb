@@ -98,6 +98,23 @@ Public Class UpdateTests
         Assert.Empty(vc.ProcessMessages())
     End Sub
 
+    <Fact>
+    Public Sub SetupFileThatCannotBeReplacedIsNoDownload()
+        Dim vc = Check("1.0.0.0", "2.0.0.0")
+        Assert.True(vc.NeedsUpgrade())
+        Dim setup = Path.Combine(Path.GetTempPath(), "ieburlbld_setup.exe")
+        File.WriteAllText(setup, "old")
+        ' An immutable file cannot be deleted, as a file locked by another process on Windows.
+        Process.Start("chattr", "+i " & setup).WaitForExit()
+        Try
+            Assert.Equal("", vc.DownloadSetupFile())
+            Assert.StartsWith("Error: ", Assert.Single(vc.ProcessMessages()))
+        Finally
+            Process.Start("chattr", "-i " & setup).WaitForExit()
+            File.Delete(setup)
+        End Try
+    End Sub
+
     <Theory>
     <InlineData(" ", "1.0.0.0", "ver.txt", "Current version is blank. Nothng to compare.")>
     <InlineData("1.0.0.0", "1.0.0.0", "", "One or other of Version File and Target File is blank, or both. Cannot compare.")>

@@ -142,6 +142,7 @@ namespace Updater
                 }
                 catch(Exception e)
                 {
+                    if (objStream != null) objStream.Dispose();
                     m_listMessages.Add("General error: " + e.Message);
                 }
             }
@@ -194,6 +195,7 @@ namespace Updater
             catch(Exception e)
             {
                 m_listMessages.Add("Error: " + e.Message + "|ERROR|17112");
+                bResult = false;
             }
 
             return bResult;
