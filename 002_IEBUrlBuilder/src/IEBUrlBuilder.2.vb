@@ -330,12 +330,12 @@ Partial Public Class IEBUrlBuilder
         If Val(txtLonMax.Text) > 180 Then txtLonMax.Text = "179.9999"
 
         ' Val reads the leading number, ignores trailing text and gives 0 for non-numeric input.
-        ' Format rounds to four places, so 12.34567 becomes 12.3457, and StripBackZeros then trims
-        ' the zeros.
-        strbld.Append("&" & strLatMax & "=" & StripBackZeros(Format(Val(txtLatMax.Text), "0.0000")))
-        strbld.Append("&" & strLatMin & "=" & StripBackZeros(Format(Val(txtLatMin.Text), "0.0000")))
-        strbld.Append("&" & strLonMax & "=" & StripBackZeros(Format(Val(txtLonMax.Text), "0.0000")))
-        strbld.Append("&" & strLonMin & "=" & StripBackZeros(Format(Val(txtLonMin.Text), "0.0000")))
+        ' ToString rounds to four places with a decimal point whatever the locale, so 12.34567
+        ' becomes 12.3457, and StripBackZeros then trims the zeros.
+        strbld.Append("&" & strLatMax & "=" & StripBackZeros(Val(txtLatMax.Text).ToString("0.0000", CultureInfo.InvariantCulture)))
+        strbld.Append("&" & strLatMin & "=" & StripBackZeros(Val(txtLatMin.Text).ToString("0.0000", CultureInfo.InvariantCulture)))
+        strbld.Append("&" & strLonMax & "=" & StripBackZeros(Val(txtLonMax.Text).ToString("0.0000", CultureInfo.InvariantCulture)))
+        strbld.Append("&" & strLonMin & "=" & StripBackZeros(Val(txtLonMin.Text).ToString("0.0000", CultureInfo.InvariantCulture)))
 
         Return strbld.ToString
 
@@ -380,14 +380,14 @@ Partial Public Class IEBUrlBuilder
 
         If ShortVer = False Then
             strbld.Append("&minmag=")
-            strbld.Append(nudMagMin.Value.ToString)
+            strbld.Append(nudMagMin.Value.ToString(CultureInfo.InvariantCulture))
             strbld.Append("&maxmag=")
-            strbld.Append(nudMagMax.Value.ToString)
+            strbld.Append(nudMagMax.Value.ToString(CultureInfo.InvariantCulture))
         Else
             strbld.Append("&nma=")
-            strbld.Append(nudMagMin.Value.ToString)
+            strbld.Append(nudMagMin.Value.ToString(CultureInfo.InvariantCulture))
             strbld.Append("&xma=")
-            strbld.Append(nudMagMax.Value.ToString)
+            strbld.Append(nudMagMax.Value.ToString(CultureInfo.InvariantCulture))
         End If
 
         Return strbld.ToString

@@ -200,10 +200,10 @@ Partial Public Class IEBUrlBuilder
         Dim iIndex As Integer = -1
 
         workingShape = CType(cboAreaShapes.SelectedItem, T4N)
-        txtLatMin.Text = CStr(workingShape.Value1)
-        txtLatMax.Text = CStr(workingShape.Value2)
-        txtLonMin.Text = CStr(workingShape.Value3)
-        txtLonMax.Text = CStr(workingShape.Value4)
+        txtLatMin.Text = workingShape.Value1.ToString(CultureInfo.InvariantCulture)
+        txtLatMax.Text = workingShape.Value2.ToString(CultureInfo.InvariantCulture)
+        txtLonMin.Text = workingShape.Value3.ToString(CultureInfo.InvariantCulture)
+        txtLonMax.Text = workingShape.Value4.ToString(CultureInfo.InvariantCulture)
 
         ' A count of 0 means none was given, so the current selection is kept. A count with no
         ' exact entry in the list also leaves it unchanged.
@@ -388,12 +388,12 @@ Partial Public Class IEBUrlBuilder
             If Val(txtLatitude.Text) - trbarSpread.Value < -88.82 Then
                 txtLatMin.Text = "-88.92"   'inset latitude widths are different and smaller towards the poles, so use chart as guide here!
             Else
-                txtLatMin.Text = CStr(Val(txtLatitude.Text) - trbarSpread.Value)
+                txtLatMin.Text = (Val(txtLatitude.Text) - trbarSpread.Value).ToString(CultureInfo.InvariantCulture)
             End If
             If Val(txtLatitude.Text) + trbarSpread.Value > 88.82 Then
                 txtLatMax.Text = "88.92"
             Else
-                txtLatMax.Text = CStr(Val(txtLatitude.Text) + trbarSpread.Value)
+                txtLatMax.Text = (Val(txtLatitude.Text) + trbarSpread.Value).ToString(CultureInfo.InvariantCulture)
             End If
             RaiseDimsWarning(1)
         End If
@@ -406,14 +406,14 @@ Partial Public Class IEBUrlBuilder
     Private Sub nudLonSpread_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nudLonSpread.ValueChanged
         If txtLongitude.Text.Trim > "" AndAlso m_bLonParsed Then
             If Val(txtLongitude.Text) - trbarSpread.Value < -180 Then
-                txtLonMin.Text = CStr(Val(txtLongitude.Text) - trbarSpread.Value + 360)
+                txtLonMin.Text = (Val(txtLongitude.Text) - trbarSpread.Value + 360).ToString(CultureInfo.InvariantCulture)
             Else
-                txtLonMin.Text = CStr(Val(txtLongitude.Text) - trbarSpread.Value)
+                txtLonMin.Text = (Val(txtLongitude.Text) - trbarSpread.Value).ToString(CultureInfo.InvariantCulture)
             End If
             If Val(txtLongitude.Text) + trbarSpread.Value > 180 Then
-                txtLonMax.Text = CStr(Val(txtLongitude.Text) + trbarSpread.Value - 360)
+                txtLonMax.Text = (Val(txtLongitude.Text) + trbarSpread.Value - 360).ToString(CultureInfo.InvariantCulture)
             Else
-                txtLonMax.Text = CStr(Val(txtLongitude.Text) + trbarSpread.Value)
+                txtLonMax.Text = (Val(txtLongitude.Text) + trbarSpread.Value).ToString(CultureInfo.InvariantCulture)
             End If
         End If
         ' Unlike the latitude handler, this call runs even when no longitude has been parsed.
@@ -478,14 +478,16 @@ Partial Public Class IEBUrlBuilder
             m_bLatParsed = True
 
         Else
+            strLat = ParseLatLon(txtLatitude.Text.Trim)
+            txtLatitude.Text = strLat
             m_bLatParsed = True
         End If
 
-        ' Only the latitude bounds are recalculated here, even when a pair also filled the
-        ' longitude box.
+        ' A pair also fills the longitude box, so its bounds are recalculated too.
         If m_bLatParsed Then
             nudLatSpread_ValueChanged(sender, e)
         End If
+        If strLon > "" Then nudLonSpread_ValueChanged(sender, e)
     End Sub
 
     Private Sub ECLongitude_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtLongitude.GotFocus
@@ -537,6 +539,8 @@ Partial Public Class IEBUrlBuilder
             m_bLonParsed = True
 
         Else
+            strLon = ParseLatLon(txtLongitude.Text.Trim)
+            txtLongitude.Text = strLon
             m_bLonParsed = True
         End If
 

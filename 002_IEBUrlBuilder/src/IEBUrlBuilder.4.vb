@@ -29,26 +29,25 @@ Partial Public Class IEBUrlBuilder
 
         If strCurrent.Contains(" ") OrElse strCurrent.Contains("°") Then
 
-            ' Splitting on a single space means a double space adds an empty part and moves the
-            ' input into a different case.
-            arrLatLon = strCurrent.Split(" "c)
+            ' Degree, minute and second signs count as spaces, and empty parts are dropped, so
+            ' "45°30'N" and "45  30 N" both give three parts.
+            arrLatLon = strCurrent.Replace("°", " ").Replace("'", " ").Replace("""", " ").Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
 
             Select Case arrLatLon.Length
 
-                ' Reached for a degree sign with no spaces. Val reads only the leading number, so
-                ' "45°30'N" gives 45 and the minutes are dropped.
+                ' Reached for degrees alone with a degree sign, such as "45°", which Val reads.
                 Case 1
 
                     If strCurrent.EndsWith("N") OrElse strCurrent.EndsWith("E") Then
 
-                        strOutput = Val(IncomingValue)
+                        strOutput = Val(IncomingValue).ToString(CultureInfo.InvariantCulture)
 
                     ElseIf strCurrent.EndsWith("S") OrElse strCurrent.EndsWith("W") Then
 
-                        strOutput = -Val(IncomingValue)
+                        strOutput = (-Val(IncomingValue)).ToString(CultureInfo.InvariantCulture)
 
                     Else
-                        strOutput = IncomingValue
+                        strOutput = Val(IncomingValue).ToString(CultureInfo.InvariantCulture)
 
                     End If
 
@@ -60,22 +59,23 @@ Partial Public Class IEBUrlBuilder
 
                         If arrLatLon(1).ToUpper = "S" OrElse arrLatLon(1).ToUpper = "W" Then
 
-                            strOutput = -Val(arrLatLon(0))
+                            strOutput = (-Val(arrLatLon(0))).ToString(CultureInfo.InvariantCulture)
 
                         Else
 
-                            strOutput = Val(arrLatLon(0))
+                            strOutput = Val(arrLatLon(0)).ToString(CultureInfo.InvariantCulture)
 
                         End If
 
                     Else
 
                         ' Degrees are held in an Integer, so a fractional degree part is rounded
-                        ' to a whole number before minutes are added.
+                        ' to a whole number before minutes are added. Minutes and seconds take
+                        ' the sign of the degrees, so "-12 45" gives -12.75.
                         intDeg = Val(arrLatLon(0))
                         decMin = Val(arrLatLon(1)) / 60
-                        decTotal = CDec(intDeg) + decMin
-                        strOutput = Format(decTotal, "0.0000")
+                        decTotal = CDec(intDeg) + If(arrLatLon(0).StartsWith("-"), -decMin, decMin)
+                        strOutput = decTotal.ToString("0.0000", CultureInfo.InvariantCulture)
 
                     End If
 
@@ -88,14 +88,14 @@ Partial Public Class IEBUrlBuilder
                         intDeg = Val(arrLatLon(0))
                         '#152
                         decMin = Val(arrLatLon(1)) / 60D
-                        decTotal = CDec(intDeg) + decMin
+                        decTotal = CDec(intDeg) + If(arrLatLon(0).StartsWith("-"), -decMin, decMin)
                         If arrLatLon(2).ToUpper = "S" OrElse arrLatLon(2).ToUpper = "W" Then
 
-                            strOutput = "-" & Format(decTotal, "0.0000")
+                            strOutput = "-" & decTotal.ToString("0.0000", CultureInfo.InvariantCulture)
 
                         Else
 
-                            strOutput = Format(decTotal, "0.0000")
+                            strOutput = decTotal.ToString("0.0000", CultureInfo.InvariantCulture)
 
                         End If
 
@@ -104,8 +104,8 @@ Partial Public Class IEBUrlBuilder
                         intDeg = Val(arrLatLon(0))
                         decMin = Val(arrLatLon(1)) / 60D
                         decSec = Val(arrLatLon(2)) / 3600D
-                        decTotal = CDec(intDeg) + decMin + decSec
-                        strOutput = Format(decTotal, "0.0000")
+                        decTotal = CDec(intDeg) + If(arrLatLon(0).StartsWith("-"), -(decMin + decSec), decMin + decSec)
+                        strOutput = decTotal.ToString("0.0000", CultureInfo.InvariantCulture)
 
                     End If
 
@@ -115,14 +115,14 @@ Partial Public Class IEBUrlBuilder
                     intDeg = Val(arrLatLon(0))
                     decMin = Val(arrLatLon(1)) / 60D
                     decSec = Val(arrLatLon(2)) / 3600D
-                    decTotal = CDec(intDeg) + decMin + decSec
+                    decTotal = CDec(intDeg) + If(arrLatLon(0).StartsWith("-"), -(decMin + decSec), decMin + decSec)
                     If arrLatLon(3).ToUpper = "S" OrElse arrLatLon(3).ToUpper = "W" Then
 
-                        strOutput = "-" & Format(decTotal, "0.0000")
+                        strOutput = "-" & decTotal.ToString("0.0000", CultureInfo.InvariantCulture)
 
                     Else
 
-                        strOutput = Format(decTotal, "0.0000")
+                        strOutput = decTotal.ToString("0.0000", CultureInfo.InvariantCulture)
 
                     End If
 
@@ -138,11 +138,11 @@ Partial Public Class IEBUrlBuilder
             ' typed, untrimmed.
             If strCurrent.EndsWith("N") OrElse strCurrent.EndsWith("E") Then
 
-                strOutput = Val(IncomingValue)
+                strOutput = Val(IncomingValue).ToString(CultureInfo.InvariantCulture)
 
             ElseIf strCurrent.EndsWith("S") OrElse strCurrent.EndsWith("W") Then
 
-                strOutput = -Val(IncomingValue)
+                strOutput = (-Val(IncomingValue)).ToString(CultureInfo.InvariantCulture)
 
             Else
 

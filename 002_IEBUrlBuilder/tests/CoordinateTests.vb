@@ -27,11 +27,13 @@ Public Class CoordinateTests
     <InlineData("45 30 36 W", "-45.5100", "", "-46.51")>
     <InlineData("45.5S, 20 15 E", "-45.5", "20.2500", "-46.5")>
     <InlineData("-5;170", "-5", "170", "-6")>
+    <InlineData("-45 30", "-45.5000", "", "-46.5")>
+    <InlineData("45°30'S", "-45.5000", "", "-46.5")>
     Public Sub TypedLatitudeIsParsedAndGivesTheBounds(typed As String, lat As String, lon As String, latMin As String)
         Dim f = StartSendingFromTab(1)
         Type(f, f.txtLatitude, typed)
         Assert.Equal({lat, lon}, {f.txtLatitude.Text, f.txtLongitude.Text})
-        Assert.Equal({latMin, CStr(Val(lat) + 1), "", ""}, Bounds(f))
+        Assert.Equal({latMin, CStr(Val(lat) + 1), If(lon = "", "", CStr(Val(lon) - 1)), If(lon = "", "", CStr(Val(lon) + 1))}, Bounds(f))
         Close(f)
     End Sub
 
@@ -51,6 +53,24 @@ Public Class CoordinateTests
         Assert.Equal({"-16", "-4", "176", "-172"}, Bounds(f))
         Assert.False(f.lblDimsWarning.Visible)
         Close(f)
+    End Sub
+
+    <Fact>
+    Public Sub CommaLocaleStillWritesDecimalPoints()
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Dim f = StartSendingFromTab(1)
+            Type(f, f.txtLatitude, "12 45")
+            f.chkAllMags.Checked = False
+            f.nudMagMin.Value = 4.5D
+            f.cmdSend.PerformClick()
+            Assert.Contains("&minmag=4.5&", Clipboard.GetText())
+            Assert.Contains("&maxlat=13.75&minlat=11.75&", Clipboard.GetText())
+            Close(f)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
     End Sub
 
     <Fact>
