@@ -530,10 +530,9 @@ Partial Public Class IEBUrlBuilder
         chkPB.Checked = My.Settings.ShowPlates
         chkSendTo3DV.Checked = My.Settings.ThreeDViewer
 
-        ' Dates are not restored, so the pickers always open on a seven-day window. Today is local
-        ' midnight, so the UTC conversion lands on the previous date in zones east of UTC. For
-        ' example, midnight at UTC+2 becomes 22:00 the day before.
-        dtpEnd.Value = Today.ToUniversalTime
+        ' Dates are not restored, so the pickers always open on a seven-day window that ends on
+        ' today's date in UTC, whatever the local time zone.
+        dtpEnd.Value = Date.UtcNow.Date
         dtpStart.Value = dtpEnd.Value.AddDays(-7)
 
         cboBrowser.SelectedIndex = My.Settings.BrowserValue
@@ -561,13 +560,13 @@ Partial Public Class IEBUrlBuilder
             My.Settings.Save()
             RebuildAreaShapes(New T4N)
         End If
-        ' Every line not starting with "#", blank lines included, needs at least six
-        ' comma-separated fields or the indexing throws. The name field therefore cannot contain a
+        ' Every line not starting with "#" needs at least six comma-separated fields; shorter
+        ' lines, blank ones included, are skipped. The name field therefore cannot contain a
         ' comma, and non-numeric fields read as 0.
         strSettings = New System.IO.StreamReader(m_strAreaShapeFile)
         Do While strSettings.EndOfStream = False
             strLine = strSettings.ReadLine.Split(","c)
-            If strLine(0).StartsWith("#") = False Then
+            If strLine(0).StartsWith("#") = False AndAlso strLine.Length >= 6 Then
                 cboAreaShapes.Items.Add(New T4N(strLine(0), CDec(Val(strLine(1))), CDec(Val(strLine(2))), CDec(Val(strLine(3))), CDec(Val(strLine(4))), CInt(Val(strLine(5)))))
             End If
         Loop

@@ -11,6 +11,26 @@ Public Class StartTests
         Assert.Equal("ALEUTIAN ISLANDS(IEB)", f.cboAreaShapes.Text)
         Assert.Equal(GetType(Form1).Assembly.GetName().Version.ToString(), f.lblVer.Text)
         Close(f)
+        File.WriteAllLines(Path.Combine(Folder, "AreaShapes.txt"), {"", "NO BOUNDS"}.Concat(lines))
+        f = Start()
+        Assert.Equal(lines.Count(Function(l) Not l.StartsWith("#")), f.cboAreaShapes.Items.Count)
+        Close(f)
+    End Sub
+
+    <Fact>
+    Public Sub EndPickerOpensOnTodayInUtcEastOfUtc()
+        Dim zone = Environment.GetEnvironmentVariable("TZ")
+        Environment.SetEnvironmentVariable("TZ", "Etc/GMT-1")
+        TimeZoneInfo.ClearCachedData()
+        Try
+            Clean()
+            Dim f = Start()
+            Assert.Equal(Date.UtcNow.Date, f.dtpEnd.Value.Date)
+            Close(f)
+        Finally
+            Environment.SetEnvironmentVariable("TZ", zone)
+            TimeZoneInfo.ClearCachedData()
+        End Try
     End Sub
 
     <Theory>
