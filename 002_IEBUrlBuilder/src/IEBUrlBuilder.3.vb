@@ -29,7 +29,7 @@ Partial Public Class IEBUrlBuilder
         lstShapes.Add("ALGIERS,29.0000,37.0000,-1.0000,8.0000,0")
         lstShapes.Add("AMERICAN30S,30.0000,39.9900,-125.0000,-75.0000,0")
         lstShapes.Add("BAJA CALIFORNIA,31.0000,34.5000,-118.0000,-114.5000,0")
-        lstShapes.Add("CAMPI FLEGRI,40.8500,40.7900,14.0300,14.1200,0")
+        lstShapes.Add("CAMPI FLEGRI,40.7900,40.8500,14.0300,14.1200,0")
         lstShapes.Add("CASCADIA(IEB),38.0000,51.0000,-128.0000,-118.0000,1000")
         lstShapes.Add("CENTRAL AMERICA(IEB),4.9200,28.7700,-118.4800,-53.4400,1000")
         lstShapes.Add("CENTRAL SOUTH AMERICA(IEB),-39.9100,-0.0140,-89.2830,-57.6560,1000")
@@ -66,7 +66,7 @@ Partial Public Class IEBUrlBuilder
         lstShapes.Add("TIP OF AFRICA,-40.0000,-15.0000,5.0000,40.0000,1000")
         lstShapes.Add("TOBA AREA,1.0000,3.5000,94.0000,100.0000,0")
         lstShapes.Add("TOBA CALDERA,2.0000,3.0000,98.2500,99.2500,0")
-        lstShapes.Add("VALPARAISO AREA,-32.0000,-32.9000,-73.0000,-71.0000,0")
+        lstShapes.Add("VALPARAISO AREA,-32.9000,-32.0000,-73.0000,-71.0000,0")
         lstShapes.Add("WIDER CA AREA,27.0000,40.0000,-123.0000,-114.0000,0")
         lstShapes.Add("YELLOWSTONE PARK,44.1023,45.1085,-111.1074,-109.9800,0")
         If updateShape.Text.Trim > "" Then lstShapes = New List(Of String)(File.ReadAllLines(m_strAreaShapeFile))
@@ -75,11 +75,11 @@ Partial Public Class IEBUrlBuilder
         Dim objWriteFile As New StreamWriter(m_strAreaShapeFile, False)
 
         For Each strShape As String In lstShapes
-            ' The match is by prefix, so a name that is the start of a longer name
-            ' replaces that line too. The replacement is written in upper case with ItemData as
+            ' The match is on the whole name before the first comma, so a longer name that starts
+            ' with it keeps its line. The replacement is written in upper case with ItemData as
             ' the event count.
-            If (updateShape.Text.Trim > "") AndAlso (strShape.StartsWith(updateShape.Text)) Then
-                strShape = updateShape.Text.ToUpper & "," & updateShape.Value1.ToString & "," & updateShape.Value2.ToString & "," & updateShape.Value3.ToString & "," & updateShape.Value4.ToString & "," & updateShape.ItemData.ToString
+            If (updateShape.Text.Trim > "") AndAlso (strShape.StartsWith(updateShape.Text & ",")) Then
+                strShape = updateShape.Text.ToUpper & "," & updateShape.Value1.ToString(CultureInfo.InvariantCulture) & "," & updateShape.Value2.ToString(CultureInfo.InvariantCulture) & "," & updateShape.Value3.ToString(CultureInfo.InvariantCulture) & "," & updateShape.Value4.ToString(CultureInfo.InvariantCulture) & "," & updateShape.ItemData.ToString
             End If
             objWriteFile.WriteLine(strShape)
         Next
@@ -134,7 +134,8 @@ Partial Public Class IEBUrlBuilder
 
         ' InputBox returns an empty string on Cancel, so Cancel takes the "No entry detected"
         ' path.
-        strShapeName = InputBox("Enter a name for the shape. You may use spaces but no other punctuation.", "Name Of Shape")
+        ' Commas are dropped from the name, since they separate the fields of the shape file.
+        strShapeName = InputBox("Enter a name for the shape. You may use spaces but no other punctuation.", "Name Of Shape").Replace(",", "")
 
         'First check that an entry has been made. Then check that the new name does not already exist. If it does exist, rebuild the file. 
         'If the name did not pre-exist, then we can add it to the list and also the text to the shapes file.
@@ -158,8 +159,7 @@ Partial Public Class IEBUrlBuilder
             If bAlreadyExists = False Then
                 Dim objWriteFile As New StreamWriter(m_strAreaShapeFile, True)
                 ' The file gets the box text as typed, while the list item holds the Val results.
-                ' For "12.5x", Val gives 12.5. A comma in the name or any box adds a field to the
-                ' line.
+                ' For "12.5x", Val gives 12.5. A comma in any box adds a field to the line.
                 objWriteFile.WriteLine(strShapeName.ToUpper & "," & txtLatMin.Text & "," & txtLatMax.Text & "," & txtLonMin.Text & "," & txtLonMax.Text & "," & cboNumEvents.SelectedItem.ToString)
                 objWriteFile.Flush()
                 objWriteFile.Close()
@@ -177,9 +177,9 @@ Partial Public Class IEBUrlBuilder
                 iIndex = cboAreaShapes.FindStringExact(strShapeName.ToUpper)
                 cboAreaShapes.Items.RemoveAt(iIndex)
 
-                ' Unlike the Val calls above, CDec and CInt on the raw text throw when a box holds
-                ' text that is not a number.
-                RebuildAreaShapes(New T4N(strShapeName.ToUpper, CDec(txtLatMin.Text), CDec(txtLatMax.Text), CDec(txtLonMin.Text), CDec(txtLonMax.Text), CInt(cboNumEvents.SelectedItem.ToString)))
+                ' The file line is written from the same Val results as the list item, so a box
+                ' that holds text that is not a number cannot stop the rewrite.
+                RebuildAreaShapes(New T4N(strShapeName.ToUpper, CDec(Val(txtLatMin.Text)), CDec(Val(txtLatMax.Text)), CDec(Val(txtLonMin.Text)), CDec(Val(txtLonMax.Text)), CInt(Val(cboNumEvents.SelectedItem.ToString))))
                 cboAreaShapes.Items.Add(updateShape)
 
             End If
@@ -252,13 +252,13 @@ Partial Public Class IEBUrlBuilder
             Try
                 ' The whole file is read and closed before the writer below truncates the same
                 ' path. A read error therefore leaves the file as it was.
-                Dim objShapesFile As New StreamReader(m_strAreaShapeFile)
-                Do Until objShapesFile.EndOfStream
-                    strInput = objShapesFile.ReadLine
-                    'if this is NOT the shape being deleted then add it to the new list
-                    If (strInput.StartsWith(deleteShape.Text) = False) Then lstNewShapes.Add(strInput)
-                Loop
-                objShapesFile.Close()
+                Using objShapesFile As New StreamReader(m_strAreaShapeFile)
+                    Do Until objShapesFile.EndOfStream
+                        strInput = objShapesFile.ReadLine
+                        'if this is NOT the shape being deleted then add it to the new list
+                        If (strInput.StartsWith(deleteShape.Text & ",") = False) Then lstNewShapes.Add(strInput)
+                    Loop
+                End Using
 
             Catch ex As Exception
                 MessageBox.Show("Unexpected error reading the shapes file: " & ex.Message, AppTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -269,13 +269,13 @@ Partial Public Class IEBUrlBuilder
                 Try
                     ' After this truncation, a failed write can leave the file partly written,
                     ' which is why the message offers the rebuild flag.
-                    Dim objShapesFile As New StreamWriter(m_strAreaShapeFile, False)
-                    For Each strLine As String In lstNewShapes
-                        objShapesFile.WriteLine(strLine)
+                    Using objShapesFile As New StreamWriter(m_strAreaShapeFile, False)
+                        For Each strLine As String In lstNewShapes
+                            objShapesFile.WriteLine(strLine)
 
-                    Next
-                    objShapesFile.Flush()
-                    objShapesFile.Close()
+                        Next
+                        objShapesFile.Flush()
+                    End Using
                 Catch ex As Exception
                     If MessageBox.Show("Unexpected error writing the shapes file: " & ex.Message & vbCrLf & vbCrLf & "This may mean the file is irreparably damaged. Consider setting the 'rebuild' flag." & vbCrLf & vbCrLf & "Would you like me to do that?", AppTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Error) = DialogResult.Yes Then
                         RebuildShapes(sender, e)
@@ -324,21 +324,22 @@ Partial Public Class IEBUrlBuilder
                 bProceed = False
             End If
         End With
+        dlgOpenFile.Dispose()
 
         If bProceed Then
             Try
-                Dim objShapesFile As New StreamReader(strShapeName)
-                Do Until objShapesFile.EndOfStream
-                    strInput = objShapesFile.ReadLine
-                    strArray = strInput.Split(","c)
-                    'To be valid for import we need six fields. The first should be a valid name and the others numeric
-                    If strArray.Length = 6 Then
-                        If (IsNumeric(strArray(1))) AndAlso (IsNumeric(strArray(2))) AndAlso (IsNumeric(strArray(3))) AndAlso (IsNumeric(strArray(4))) AndAlso (IsNumeric(strArray(5))) Then
-                            lstNewShapes.Add(strArray)
+                Using objShapesFile As New StreamReader(strShapeName)
+                    Do Until objShapesFile.EndOfStream
+                        strInput = objShapesFile.ReadLine
+                        strArray = strInput.Split(","c)
+                        'To be valid for import we need six fields. The first should be a valid name and the others numeric
+                        If strArray.Length = 6 Then
+                            If (IsNumeric(strArray(1))) AndAlso (IsNumeric(strArray(2))) AndAlso (IsNumeric(strArray(3))) AndAlso (IsNumeric(strArray(4))) AndAlso (IsNumeric(strArray(5))) Then
+                                lstNewShapes.Add(strArray)
+                            End If
                         End If
-                    End If
-                Loop
-                objShapesFile.Close()
+                    Loop
+                End Using
 
             Catch ex As Exception
                 MessageBox.Show("Unexpected error reading the input file: " & ex.Message, AppTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -349,14 +350,14 @@ Partial Public Class IEBUrlBuilder
             ' nothing.
             If bProceed = True Then
                 Try
-                    Dim objShapesFile As New StreamWriter(m_strAreaShapeFile, True)
-                    For Each strLine As String() In lstNewShapes
-                        'have to do this for both the list item above and the file item below to retain file integrity
-                        cboAreaShapes.Items.Add(New T4N(strLine(0).ToUpper, CDec(Val(strLine(1))), CDec(Val(strLine(2))), CDec(Val(strLine(3))), CDec(Val(strLine(4))), CInt(Val(strLine(5)))))
-                        objShapesFile.WriteLine(strLine(0).ToUpper & "," & strLine(1) & "," & strLine(2) & "," & strLine(3) & "," & strLine(4) & "," & strLine(5))
-                    Next
-                    objShapesFile.Flush()
-                    objShapesFile.Close()
+                    Using objShapesFile As New StreamWriter(m_strAreaShapeFile, True)
+                        For Each strLine As String() In lstNewShapes
+                            'have to do this for both the list item above and the file item below to retain file integrity
+                            cboAreaShapes.Items.Add(New T4N(strLine(0).ToUpper, CDec(Val(strLine(1))), CDec(Val(strLine(2))), CDec(Val(strLine(3))), CDec(Val(strLine(4))), CInt(Val(strLine(5)))))
+                            objShapesFile.WriteLine(strLine(0).ToUpper & "," & strLine(1) & "," & strLine(2) & "," & strLine(3) & "," & strLine(4) & "," & strLine(5))
+                        Next
+                        objShapesFile.Flush()
+                    End Using
                 Catch ex As Exception
                     MessageBox.Show("Unexpected error writing to the shapes file: " & ex.Message & vbCrLf & vbCrLf & "You should close and re-open to see if the file is OK", AppTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     bProceed = False

@@ -32,7 +32,7 @@ Public Class AreaTests
         Assert.Equal("MY AREA,1.5,2,-3,4,20", Shapes().Last())
         Assert.Equal("MY AREA", f.cboAreaShapes.Text)
 
-        f.txtLatMax.Text = "5"
+        f.txtLatMax.Text = "5x"
         Answer("OK", "My Area")
         f.cmdSaveShape.PerformClick()
         Answer("OK", "Iceland")
