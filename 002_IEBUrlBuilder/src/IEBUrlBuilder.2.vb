@@ -41,12 +41,13 @@ Partial Public Class IEBUrlBuilder
             If txtMapCaption.Text.Trim > "" Then
                 cHelper.Length = 0
                 cHelper.Append(txtMapCaption.Text.Trim)
-                ' Only spaces, colons and commas are percent-encoded, so "North: coast, deep"
-                ' becomes "North%3A%20coast%2C%20deep". Other characters go into the link as
-                ' typed.
+                ' Spaces, colons, commas, ampersands, hashes and equals signs are percent-encoded,
+                ' so "North: coast, deep" becomes "North%3A%20coast%2C%20deep". Other characters
+                ' go into the link as typed.
                 cHelper.Replace(" ", "%20")
                 cHelper.Replace(":", "%3A")
                 cHelper.Replace(",", "%2C")
+                cHelper.Replace("&", "%26").Replace("#", "%23").Replace("=", "%3D")
                 ' The map takes the caption as "name"; the table link sends the same text as
                 ' "rgn".
                 cURL.Append("&name=" & cHelper.ToString)
@@ -93,6 +94,7 @@ Partial Public Class IEBUrlBuilder
                 cHelper.Replace(" ", "%20")
                 cHelper.Replace(":", "%3A")
                 cHelper.Replace(",", "%2C")
+                cHelper.Replace("&", "%26").Replace("#", "%23").Replace("=", "%3D")
                 cURL.Append("&rgn=" & cHelper.ToString)
             End If
             If txtHTMLTitle.Text.Trim = "" Then
@@ -103,6 +105,7 @@ Partial Public Class IEBUrlBuilder
                 cHelper.Replace(" ", "%20")
                 cHelper.Replace(":", "%3A")
                 cHelper.Replace(",", "%2C")
+                cHelper.Replace("&", "%26").Replace("#", "%23").Replace("=", "%3D")
                 cURL.Append("&title=" & cHelper.ToString)
             End If
             If txtHTMLSubTitle.Text.Trim = "" Then
@@ -132,6 +135,7 @@ Partial Public Class IEBUrlBuilder
                 cHelper.Replace(" ", "%20")
                 cHelper.Replace(":", "%3A")
                 cHelper.Replace(",", "%2C")
+                cHelper.Replace("&", "%26").Replace("#", "%23").Replace("=", "%3D")
                 cURL.Append("&stitle=" & cHelper.ToString)
             End If
             If optBrowser.Checked = True Then
@@ -421,7 +425,8 @@ Partial Public Class IEBUrlBuilder
 
     Private Sub CheckAll_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkSendAll.CheckedChanged
         ' m_bLoading stops the three target handlers from clearing chkSendAll and re-entering this
-        ' handler mid-update.
+        ' handler mid-update, and stops this handler when a target handler clears chkSendAll.
+        If m_bLoading = True Then Exit Sub
         m_bLoading = True
         If chkSendAll.Checked = True Then
             chkSend2HTML.Checked = True
@@ -439,20 +444,25 @@ Partial Public Class IEBUrlBuilder
 
     Private Sub chkSend2HTML_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkSend2HTML.CheckedChanged
         If m_bLoading = True Then Exit Sub
-        ' If chkSendAll was checked, clearing it raises CheckAll_CheckedChanged, which resets the
-        ' targets to map only. So changing one target while send-all is on leaves just the map
-        ' selected. If chkSendAll was already clear, no event fires.
+        ' The flag keeps CheckAll_CheckedChanged from resetting the targets to map only, so
+        ' changing one target while send-all is on leaves the others as they are.
+        m_bLoading = True
         chkSendAll.Checked = False
+        m_bLoading = False
     End Sub
 
     Private Sub chkSend2Map_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkSend2Map.CheckedChanged
         If m_bLoading = True Then Exit Sub
+        m_bLoading = True
         chkSendAll.Checked = False
+        m_bLoading = False
     End Sub
 
     Private Sub chkSendTo3DV_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkSendTo3DV.CheckedChanged
         If m_bLoading = True Then Exit Sub
+        m_bLoading = True
         chkSendAll.Checked = False
+        m_bLoading = False
     End Sub
 
     Private Sub IEBUrlBuilder_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing

@@ -158,9 +158,9 @@ Partial Public Class IEBUrlBuilder
 
     ''' <summary>
     ''' Shows warning labels when any bound sits exactly on a map limit: 180 or -180 longitude,
-    ''' 88.92 or -88.92 latitude. The general warning appears only for tab 1. While any bound is at
-    ''' a limit no label is hidden, so one shown earlier stays on. All three clear only when no
-    ''' bound is at a limit.
+    ''' 88.92 or -88.92 latitude. The general warning appears only for tab 1, and stays on while any
+    ''' bound is at a limit. The longitude and latitude labels each show only while their own
+    ''' bounds are at a limit. All three clear when no bound is at a limit.
     ''' </summary>
     Private Sub RaiseDimsWarning(ByVal tabNumber As Integer)
 
@@ -172,10 +172,14 @@ Partial Public Class IEBUrlBuilder
             End If
             If Val(txtLonMin.Text) = -180D OrElse Val(txtLonMax.Text) = 180D Then
                 lblLonLimit.Visible = True
+            Else
+                lblLonLimit.Visible = False
             End If
 
             If Val(txtLatMin.Text) = -88.92 OrElse Val(txtLatMax.Text) = 88.92 Then
                 lblLatLimit.Visible = True
+            Else
+                lblLatLimit.Visible = False
             End If
 
         Else
@@ -263,6 +267,7 @@ Partial Public Class IEBUrlBuilder
             End If
 
         End If
+        ofd.Dispose()
 
     End Sub
 

@@ -77,7 +77,7 @@ Public Class SendTests
     End Sub
 
     <Fact>
-    Public Sub SendAllSendsEveryTargetAndUntickingOneLeavesTheMap()
+    Public Sub SendAllSendsEveryTargetAndUntickingOneKeepsTheOthers()
         Dim f = StartSending("optBrowser")
         f.chkSendAll.Checked = True
         f.cmdSend.PerformClick()
@@ -85,6 +85,9 @@ Public Class SendTests
         Assert.Equal({"http://www.iris.edu/3dv/index.html", "http://www.iris.edu/ieb/evtable.phtml", "http://www.iris.edu/ieb/index.html"},
                      Browsed().Select(Function(l) l.Split("?"c)(0)).OrderBy(Function(l) l, StringComparer.Ordinal))
         f.chkSendTo3DV.Checked = False
+        Assert.Equal({False, True, True, False}, {f.chkSendAll.Checked, f.chkSend2HTML.Checked, f.chkSend2Map.Checked, f.chkSendTo3DV.Checked})
+        f.chkSendAll.Checked = True
+        f.chkSendAll.Checked = False
         Assert.Equal({False, False, True, False}, {f.chkSendAll.Checked, f.chkSend2HTML.Checked, f.chkSend2Map.Checked, f.chkSendTo3DV.Checked})
         f.chkSend2Map.Checked = False
         f.cmdSend.PerformClick()
