@@ -473,12 +473,8 @@ Partial Public Class IEBUrlBuilder
         ElseIf txtLatitude.Text.Trim = "" Then
             m_bLatParsed = False
 
-        ElseIf txtLatitude.Text.Trim.Contains(" ") Then
-            strLat = ParseLatLon(txtLatitude.Text.Trim)
-            txtLatitude.Text = strLat
-            m_bLatParsed = True
-
         Else
+            ' A lone value, spaced or not, is parsed: "45 30 S", "45.5S" and "45°30'S" alike.
             strLat = ParseLatLon(txtLatitude.Text.Trim)
             txtLatitude.Text = strLat
             m_bLatParsed = True
@@ -534,12 +530,8 @@ Partial Public Class IEBUrlBuilder
         ElseIf txtLongitude.Text.Trim = "" Then
             m_bLonParsed = False
 
-        ElseIf txtLongitude.Text.Trim.Contains(" ") Then
-            strLon = ParseLatLon(txtLongitude.Text.Trim)
-            txtLongitude.Text = strLon
-            m_bLonParsed = True
-
         Else
+            ' A lone value, spaced or not, is parsed: "45 30 S", "45.5S" and "45°30'S" alike.
             strLon = ParseLatLon(txtLongitude.Text.Trim)
             txtLongitude.Text = strLon
             m_bLonParsed = True
