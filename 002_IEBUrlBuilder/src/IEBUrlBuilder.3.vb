@@ -177,9 +177,9 @@ Partial Public Class IEBUrlBuilder
                 iIndex = cboAreaShapes.FindStringExact(strShapeName.ToUpper)
                 cboAreaShapes.Items.RemoveAt(iIndex)
 
-                ' The file line is written from the same Val results as the list item, so a box
-                ' that holds text that is not a number cannot stop the rewrite.
-                RebuildAreaShapes(New T4N(strShapeName.ToUpper, CDec(Val(txtLatMin.Text)), CDec(Val(txtLatMax.Text)), CDec(Val(txtLonMin.Text)), CDec(Val(txtLonMax.Text)), CInt(Val(cboNumEvents.SelectedItem.ToString))))
+                ' The file line is written from the list item itself, with its Val results, so a
+                ' box that holds text that is not a number cannot stop the rewrite.
+                RebuildAreaShapes(updateShape)
                 cboAreaShapes.Items.Add(updateShape)
 
             End If
