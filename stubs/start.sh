@@ -4,8 +4,8 @@
 # the user's user.config (its folder is named after the SHA-1 of the program's file URL), so the
 # setting is written there.
 cd "$(dirname "$0")/.." || exit 1
-stubs/build.sh && dotnet build -v q 002_IEBUrlBuilder/src || exit 1
-exe="$PWD/002_IEBUrlBuilder/src/bin/Debug/net48/IEBUrlBuilder.exe"
+stubs/build.sh && dotnet build -v q IEBUrlBuilder/src || exit 1
+exe="$PWD/IEBUrlBuilder/src/bin/Debug/net48/IEBUrlBuilder.exe"
 hash=$(printf 'file://%s' "$exe" | sha1sum | cut -c1-40)
 python3 - "$HOME/.local/share/IEBUrlBuilder/IEBUrlBuilder.exe_Url_$hash/user.config" <<'PY'
 import os, sys, xml.etree.ElementTree as ET
