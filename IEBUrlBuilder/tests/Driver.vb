@@ -14,6 +14,8 @@ Friend Module Driver
 
     ''' <summary>Empties the program folder and puts every setting back to its default.</summary>
     Friend Sub Clean()
+        ' Mono's file dialog falls back to the Desktop folder when the folder it remembers is gone.
+        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
         For Each f In Directory.GetFiles(Folder)
             File.Delete(f)
         Next
