@@ -144,8 +144,8 @@ Partial Public Class IEBUrlBuilder
 
             ' Names are stored in upper case, so comparing against the upper-cased input makes the
             ' check ignore case. Every item in the list must be a T4N or this loop throws.
-            For Each strItem As T4N In cboAreaShapes.Items
-                If strItem.Text = strShapeName.ToUpper Then
+            For Each savedShape As T4N In cboAreaShapes.Items
+                If savedShape.Text = strShapeName.ToUpper Then
                     bAlreadyExists = True
                     Exit For
                 End If
@@ -302,7 +302,7 @@ Partial Public Class IEBUrlBuilder
     Private Sub cmdImportShapes_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdImportShapes.Click
         Dim bProceed As Boolean
         Dim strInput As String = ""
-        Dim strShapeName As String = ""
+        Dim strFileName As String = ""
         Dim lstNewShapes As New List(Of String())
         Dim strArray() As String
         Dim newShape As New T4N()
@@ -319,7 +319,7 @@ Partial Public Class IEBUrlBuilder
             .CheckFileExists = True
             .Title = "Select the file that contains the list of shapes."
             If .ShowDialog = Windows.Forms.DialogResult.OK Then
-                strShapeName = .FileName
+                strFileName = .FileName
             Else
                 bProceed = False
             End If
@@ -328,7 +328,7 @@ Partial Public Class IEBUrlBuilder
 
         If bProceed Then
             Try
-                Using objShapesFile As New StreamReader(strShapeName)
+                Using objShapesFile As New StreamReader(strFileName)
                     Do Until objShapesFile.EndOfStream
                         strInput = objShapesFile.ReadLine
                         strArray = strInput.Split(","c)

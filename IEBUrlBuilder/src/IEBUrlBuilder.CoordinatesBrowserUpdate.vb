@@ -277,7 +277,7 @@ Partial Public Class IEBUrlBuilder
         Dim blnNeeds As Boolean = False
         Dim clsVUC = New Updater.VersionChecker
         Dim strUpgrade As String
-        Dim aa As String
+        Dim strFile As String
         Dim er As Exception
 
         ' Disabled first so the check runs once. The message box below keeps pumping messages, and
@@ -298,10 +298,10 @@ Partial Public Class IEBUrlBuilder
 
             If blnNeeds Then
                 'Get rid of all the _setup.exe files
-                For Each aa In My.Computer.FileSystem.GetFiles(cAPPF.ApplicationFolderPath)
-                    If aa.Contains("_setup.exe") Then
+                For Each strFile In My.Computer.FileSystem.GetFiles(cAPPF.ApplicationFolderPath)
+                    If strFile.Contains("_setup.exe") Then
 
-                        My.Computer.FileSystem.DeleteFile(aa)
+                        My.Computer.FileSystem.DeleteFile(strFile)
 
                     End If
                 Next

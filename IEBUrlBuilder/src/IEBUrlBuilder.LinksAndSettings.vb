@@ -236,20 +236,19 @@ Partial Public Class IEBUrlBuilder
             If FirstItem = False Then strbld.Append("&")
             strbld.Append(strStartDate & "=1970-01-01&" & strEndDate & "=" & Date.UtcNow.AddDays(1).ToString("yyyy-MM-dd"))
         Else
-            ' The local names run opposite to their use: dtEnd carries the query start and dtStart
-            ' the query end. The later of the two picker days gets one day added so that whole day
-            ' is included. Inverted pickers are swapped rather than rejected. Example: start day D
-            ' and end day D+7 give st=D and et=D+8.
+            ' The later of the two picker days gets one day added so that whole day is included.
+            ' Inverted pickers are swapped rather than rejected. Example: start day D and end day
+            ' D+7 give st=D and et=D+8.
             If DateValue(dtpStart.Value) > DateValue(dtpEnd.Value) Then
-                dtEnd = dtpEnd.Value
-                dtStart = dtpStart.Value.AddDays(1)
+                dtStart = dtpEnd.Value
+                dtEnd = dtpStart.Value.AddDays(1)
             Else
-                dtEnd = DateValue(dtpStart.Value.ToString)
-                dtStart = DateValue(dtpEnd.Value.AddDays(1).ToString)
+                dtStart = DateValue(dtpStart.Value.ToString)
+                dtEnd = DateValue(dtpEnd.Value.AddDays(1).ToString)
             End If
             ' FirstItem is True only for the map link, whose base already ends in "&".
             If FirstItem = False Then strbld.Append("&")
-            strbld.Append(strStartDate & "=" & dtEnd.ToString("yyyy-MM-dd") & "&" & strEndDate & "=" & dtStart.ToString("yyyy-MM-dd"))
+            strbld.Append(strStartDate & "=" & dtStart.ToString("yyyy-MM-dd") & "&" & strEndDate & "=" & dtEnd.ToString("yyyy-MM-dd"))
         End If
         BuildDateString = strbld.ToString
 
@@ -466,19 +465,19 @@ Partial Public Class IEBUrlBuilder
     End Sub
 
     Private Sub IEBUrlBuilder_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Dim strWriter As System.IO.StreamWriter
+        Dim objWriteFile As System.IO.StreamWriter
 
         Try
-            strWriter = Nothing
+            objWriteFile = Nothing
             ' Only user or owner closes save anything. Shutdown, task-manager and application-exit
             ' closes skip both saving and the upgrade launch.
             If e.CloseReason = Windows.Forms.CloseReason.UserClosing Or e.CloseReason = Windows.Forms.CloseReason.FormOwnerClosing Then
                 ' settings.txt holds only the save flag and is written even when the flag is off,
                 ' so a choice not to save is itself remembered. If this write fails, the outer
                 ' handler skips both the settings and the upgrade.
-                strWriter = New System.IO.StreamWriter(cAPPF.ApplicationFolderPath & "\settings.txt", False)
-                strWriter.WriteLine(chkSaveSettings.Checked.ToString)
-                strWriter.Close()
+                objWriteFile = New System.IO.StreamWriter(cAPPF.ApplicationFolderPath & "\settings.txt", False)
+                objWriteFile.WriteLine(chkSaveSettings.Checked.ToString)
+                objWriteFile.Close()
 
                 If chkSaveSettings.Checked = True Then
                     'write settings to file on close
@@ -519,7 +518,7 @@ Partial Public Class IEBUrlBuilder
     End Sub
 
     Private Sub IEBUrlBuilder_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim strSettings As System.IO.StreamReader = Nothing
+        Dim objReadFile As System.IO.StreamReader = Nothing
         Dim strLine() As String
 
         lblVer.Text = My.Application.Info.Version.ToString
@@ -550,11 +549,11 @@ Partial Public Class IEBUrlBuilder
         cboMapType.SelectedIndex = My.Settings.MapType
 
         If My.Computer.FileSystem.FileExists(cAPPF.ApplicationFolderPath & "\settings.txt") = True Then
-            strSettings = New System.IO.StreamReader(cAPPF.ApplicationFolderPath & "\settings.txt")
+            objReadFile = New System.IO.StreamReader(cAPPF.ApplicationFolderPath & "\settings.txt")
             ' The file holds the text of a Boolean, "True" or "False". Without the file, saving
             ' defaults to on.
-            chkSaveSettings.Checked = CBool(strSettings.ReadLine)
-            strSettings.Close()
+            chkSaveSettings.Checked = CBool(objReadFile.ReadLine)
+            objReadFile.Close()
         Else
             chkSaveSettings.Checked = True
         End If
@@ -573,14 +572,14 @@ Partial Public Class IEBUrlBuilder
         ' Every line not starting with "#" needs at least six comma-separated fields; shorter
         ' lines, blank ones included, are skipped. The name field therefore cannot contain a
         ' comma, and non-numeric fields read as 0.
-        strSettings = New System.IO.StreamReader(m_strAreaShapeFile)
-        Do While strSettings.EndOfStream = False
-            strLine = strSettings.ReadLine.Split(","c)
+        objReadFile = New System.IO.StreamReader(m_strAreaShapeFile)
+        Do While objReadFile.EndOfStream = False
+            strLine = objReadFile.ReadLine.Split(","c)
             If strLine(0).StartsWith("#") = False AndAlso strLine.Length >= 6 Then
                 cboAreaShapes.Items.Add(New T4N(strLine(0), CDec(Val(strLine(1))), CDec(Val(strLine(2))), CDec(Val(strLine(3))), CDec(Val(strLine(4))), CInt(Val(strLine(5)))))
             End If
         Loop
-        strSettings.Close()
+        objReadFile.Close()
         If cboAreaShapes.Items.Count > 0 Then cboAreaShapes.SelectedIndex = 0
         m_bLoading = False
         tmrUpdate.Enabled = True ' I don't know why when setting this in design view it doesn't stick.

@@ -206,20 +206,20 @@ namespace Updater
             int lnInstr = 0;
             string lsOutput = "";
 
-            string lstrsc = "\\";
+            string lsSeparator = "\\";
 
             if(PathAndFileName!=null)
             {
                 if(String.Compare(PathAndFileName.Trim(), "")>0)
                 {
-                    if(PathAndFileName.Contains(lstrsc)==false)
+                    if(PathAndFileName.Contains(lsSeparator)==false)
                     {
-                        lstrsc = "/";
+                        lsSeparator = "/";
                     }
 
-                    if (PathAndFileName.Contains(lstrsc))
+                    if (PathAndFileName.Contains(lsSeparator))
                     {
-                        lnInstr = Strings.InStrRev(PathAndFileName, lstrsc, -1, CompareMethod.Binary);
+                        lnInstr = Strings.InStrRev(PathAndFileName, lsSeparator, -1, CompareMethod.Binary);
                         if (lnInstr > 0)
                         {
                             if (ExtractPath)
