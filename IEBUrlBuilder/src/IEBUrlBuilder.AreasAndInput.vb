@@ -196,7 +196,7 @@ Partial Public Class IEBUrlBuilder
     ''' selected, or Value1 is read from Nothing.
     ''' </summary>
     Private Sub cmdFillBoxes_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdFillBoxes.Click
-        Dim workingShape As New T4N()
+        Dim workingShape As T4N
         Dim iIndex As Integer = -1
 
         workingShape = CType(cboAreaShapes.SelectedItem, T4N)
@@ -244,7 +244,7 @@ Partial Public Class IEBUrlBuilder
         Dim bProceed As Boolean
         Dim strInput As String = ""
         Dim lstNewShapes As New List(Of String)
-        Dim deleteShape As New T4N()
+        Dim deleteShape As T4N
         bProceed = True
         If MessageBox.Show("This will delete the shape named in the selection box below. This action cannot be undone. Proceed?", AppTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
             deleteShape = CType(cboAreaShapes.SelectedItem, T4N)
@@ -305,7 +305,6 @@ Partial Public Class IEBUrlBuilder
         Dim strFileName As String = ""
         Dim lstNewShapes As New List(Of String())
         Dim strArray() As String
-        Dim newShape As New T4N()
         Dim dlgOpenFile As OpenFileDialog
 
         bProceed = True
@@ -374,8 +373,8 @@ Partial Public Class IEBUrlBuilder
     ''' controls.
     ''' </summary>
     Private Sub SpreadTrackBarValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles trbarSpread.ValueChanged
-        nudLatSpread.Value = CDec(trbarSpread.Value)
-        nudLonSpread.Value = CDec(trbarSpread.Value)
+        nudLatSpread.Value = trbarSpread.Value
+        nudLonSpread.Value = trbarSpread.Value
     End Sub
 
     ''' <summary>

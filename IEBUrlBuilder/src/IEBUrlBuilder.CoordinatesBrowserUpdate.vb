@@ -74,7 +74,7 @@ Partial Public Class IEBUrlBuilder
                         ' the sign of the degrees, so "-12 45" gives -12.75.
                         intDeg = Val(arrLatLon(0))
                         decMin = Val(arrLatLon(1)) / 60
-                        decTotal = CDec(intDeg) + If(arrLatLon(0).StartsWith("-"), -decMin, decMin)
+                        decTotal = intDeg + If(arrLatLon(0).StartsWith("-"), -decMin, decMin)
                         strOutput = decTotal.ToString("0.0000", CultureInfo.InvariantCulture)
 
                     End If
@@ -86,9 +86,8 @@ Partial Public Class IEBUrlBuilder
                     If arrLatLon(2).ToUpper = "N" OrElse arrLatLon(2).ToUpper = "S" OrElse arrLatLon(2).ToUpper = "E" OrElse arrLatLon(2).ToUpper = "W" Then
 
                         intDeg = Val(arrLatLon(0))
-                        '#152
                         decMin = Val(arrLatLon(1)) / 60D
-                        decTotal = CDec(intDeg) + If(arrLatLon(0).StartsWith("-"), -decMin, decMin)
+                        decTotal = intDeg + If(arrLatLon(0).StartsWith("-"), -decMin, decMin)
                         If arrLatLon(2).ToUpper = "S" OrElse arrLatLon(2).ToUpper = "W" Then
 
                             strOutput = "-" & decTotal.ToString("0.0000", CultureInfo.InvariantCulture)
@@ -104,7 +103,7 @@ Partial Public Class IEBUrlBuilder
                         intDeg = Val(arrLatLon(0))
                         decMin = Val(arrLatLon(1)) / 60D
                         decSec = Val(arrLatLon(2)) / 3600D
-                        decTotal = CDec(intDeg) + If(arrLatLon(0).StartsWith("-"), -(decMin + decSec), decMin + decSec)
+                        decTotal = intDeg + If(arrLatLon(0).StartsWith("-"), -(decMin + decSec), decMin + decSec)
                         strOutput = decTotal.ToString("0.0000", CultureInfo.InvariantCulture)
 
                     End If
@@ -115,7 +114,7 @@ Partial Public Class IEBUrlBuilder
                     intDeg = Val(arrLatLon(0))
                     decMin = Val(arrLatLon(1)) / 60D
                     decSec = Val(arrLatLon(2)) / 3600D
-                    decTotal = CDec(intDeg) + If(arrLatLon(0).StartsWith("-"), -(decMin + decSec), decMin + decSec)
+                    decTotal = intDeg + If(arrLatLon(0).StartsWith("-"), -(decMin + decSec), decMin + decSec)
                     If arrLatLon(3).ToUpper = "S" OrElse arrLatLon(3).ToUpper = "W" Then
 
                         strOutput = "-" & decTotal.ToString("0.0000", CultureInfo.InvariantCulture)
@@ -276,7 +275,6 @@ Partial Public Class IEBUrlBuilder
     Private Sub tmrUpdate_Tick(sender As Object, e As EventArgs) Handles tmrUpdate.Tick
         Dim blnNeeds As Boolean = False
         Dim clsVUC = New Updater.VersionChecker
-        Dim strUpgrade As String
         Dim strFile As String
         Dim er As Exception
 

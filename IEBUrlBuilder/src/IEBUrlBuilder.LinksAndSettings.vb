@@ -400,12 +400,8 @@ Partial Public Class IEBUrlBuilder
     Private Function BuildDepthString(ByVal ShortVer As Boolean) As String
         'depth
         '&mindepth=0&maxdepth=900
-        Dim strDepthMin As String
-        Dim strDepthMax As String
         Dim strbld As New System.Text.StringBuilder("")
 
-        strDepthMin = ""
-        strDepthMax = ""
         If ShortVer = False Then
             strbld.Append("&mindepth=")
             strbld.Append(nudMinDepth.Value.ToString)

@@ -109,7 +109,7 @@ namespace Updater
                         m_strSetupWebFile = objStream.ReadLine(); //Setup file with path in the web.
                         m_strSetupFileName = NameFromPathAndFilename(m_strSetupWebFile, false); //Setup file from the web.
                     }
-                    catch(Exception e)
+                    catch(Exception)
                     {
                         m_strSetupWebFile = "";
                     }
@@ -164,7 +164,7 @@ namespace Updater
                     strResult = m_strApplicationTargetFolder + "\\" + m_strSetupFileName;
                 }
             }
-            catch(Exception e)
+            catch(Exception)
             {
                 strResult = "";
             }
