@@ -14,8 +14,11 @@ Friend Module Driver
 
     ''' <summary>Empties the program folder and puts every setting back to its default.</summary>
     Friend Sub Clean()
-        ' Mono's file dialog falls back to the Desktop folder when the folder it remembers is gone.
-        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
+        ' Mono's file dialog opens in the folder it remembers in ~/.mono/mwf_config. A folder that is
+        ' gone, or that holds images, hangs it under the test host; without the file it opens in
+        ' the current folder.
+        Dim dialogMemory = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), ".mono", "mwf_config")
+        If File.Exists(dialogMemory) Then File.Delete(dialogMemory)
         For Each f In Directory.GetFiles(Folder)
             File.Delete(f)
         Next
